@@ -58,10 +58,8 @@ Public Class cls_DaysLeft
                     frm_Main.dgv_Event(4, myRow).Value = Format(Math.Truncate(span.TotalHours), "#,0") & " 時間"
                 Else
                     If Format(inputDate, "yyyy/MM/dd") > Format(today, "yyyy/MM/dd") Then
-                        ' Minutes and seconds are taken from the clock, not from span. At 15:20:10
-                        ' this shows 40分 50秒.
                         frm_Main.dgv_Event(4, myRow).Value = Format(Math.Truncate(span.TotalHours), "#,0") _
-                            & " 時間  " & (60 - CInt(Format(today, "mm"))) & "分 " & (60 - CInt(Format(today, "ss"))) & "秒"
+                            & " 時間  " & span.Minutes & "分 " & span.Seconds & "秒"
                     Else
                         frm_Main.dgv_Event(4, myRow).Value = "-" & Format(Math.Truncate(span.TotalHours), "#,0") _
                             & " 時間  " & (CInt(Format(today, "mm"))) & "分 " & (CInt(Format(today, "ss"))) & "秒"

@@ -130,7 +130,7 @@ Public Class cls_Holidays
             Case "*母の日"
                 date_lastMakeDay = fnc_NthSunday(int_ThisYYYY, 5, 2)
             Case "*父の日"
-                date_lastMakeDay = fnc_NthSunday(int_ThisYYYY, 6, 2)
+                date_lastMakeDay = fnc_NthSunday(int_ThisYYYY, 6, 3)
             Case "*クリスマス"
                 If str_TodaysMMdd > "12/25" Then
                     date_lastMakeDay = (int_ThisYYYY + 1).ToString & "/12/25"
