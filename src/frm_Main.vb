@@ -129,7 +129,6 @@ Public Class frm_Main
             lst_Holidays.Visible = False
 
             Me.Visible = False
-            Me.ShowInTaskbar = False
 
             If lst_Holidays.Visible Then
                 lst_Holidays.Visible = False
@@ -350,9 +349,8 @@ Public Class frm_Main
             Case 0
                 If dgv_Event.CurrentCell.Value = "" Then
                 Else
-                    ' F2 enters edit mode. One Left key per character then moves the caret to the
+                    ' BeginEdit enters edit mode. One Left key per character then moves the caret to the
                     ' start, so "ABCDE" sends five Left keys.
-                    System.Windows.Forms.SendKeys.Send("{F2}")
                     dgv_Event.BeginEdit(False)
                     For i As Integer = (dgv_Event(HitCol, HitRow).Value.ToString.Length - 1) To 0 Step -1
                         System.Windows.Forms.SendKeys.Send("{Left}")
@@ -375,7 +373,6 @@ Public Class frm_Main
             Case 5
                 If dgv_Event.CurrentCell.Value = "" Then
                 Else
-                    System.Windows.Forms.SendKeys.Send("{F2}")
                     dgv_Event.BeginEdit(False)
                     For i As Integer = (dgv_Event(HitCol, HitRow).Value.ToString.Length - 1) To 0 Step -1
                         System.Windows.Forms.SendKeys.Send("{Left}")
@@ -571,8 +568,8 @@ Public Class frm_Main
         dgv_Event.Rows.Insert(0)
         Call cls_DGV.prc_Initialize_Row(0)
         dgv_Event(0, 0).Selected = True
+        dgv_Event.CurrentCell = dgv_Event(0, 0)
 
-        System.Windows.Forms.SendKeys.Send("{F2}")
         dgv_Event.BeginEdit(True)
 
     End Sub

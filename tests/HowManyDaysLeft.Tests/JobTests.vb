@@ -1,5 +1,4 @@
 ''' <summary>One test a job, through the default main window as the program starts it.</summary>
-<TestCaseOrderer("HowManyDaysLeft.Tests.ByName", "HowManyDaysLeft.Tests")>
 Partial Public Class AppTests
 
     Private Shared ReadOnly Run As String = "Software\Microsoft\Windows\CurrentVersion\Run"
@@ -93,6 +92,8 @@ Partial Public Class AppTests
         Assert.Equal(3, f.dgv_Event.Rows.Count)
         Assert.Equal({"", "年月日", "", "日数", "", "", ""}, Enumerable.Range(0, 7).Select(Function(c) Cell(f, c, 0)))
         Assert.Equal("東京オリンピック 開催日", Cell(f, 0, 1))
+        Assert.Same(f.dgv_Event(0, 0), f.dgv_Event.CurrentCell)
+        Assert.True(f.dgv_Event.IsCurrentCellInEditMode)
         Assert.False(f.IsTimer4EventOn)
     End Sub
 
@@ -192,6 +193,7 @@ Partial Public Class AppTests
     <Fact>
     Sub Tray_CloseHidesTheWindow_AndTheTrayMenuBringsItBack()
         Dim f = Start()
+        Dim handle = f.Handle
         f.Close()
         Assert.False(f.IsDisposed)
         Assert.False(f.Visible)
@@ -199,6 +201,7 @@ Partial Public Class AppTests
         f.ContextMenu_Show_Main.PerformClick()
         Assert.True(f.Visible)
         Assert.False(f.NotifyIcon.Visible)
+        Assert.Equal(handle, f.Handle)
     End Sub
 
     <Fact>

@@ -1,19 +1,6 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Runs the tests by name. Under Mono a main window that went to the tray and back leaves the
-''' windows made after it unable to show, so the test named Tray_ must come last.
-''' </summary>
-Public Class ByName
-    Implements Xunit.Sdk.ITestCaseOrderer
-
-    Public Function OrderTestCases(Of T As Xunit.Abstractions.ITestCase)(testCases As IEnumerable(Of T)) As IEnumerable(Of T) _
-        Implements Xunit.Sdk.ITestCaseOrderer.OrderTestCases
-        Return testCases.OrderBy(Function(c) c.TestMethod.Method.Name, StringComparer.Ordinal)
-    End Function
-End Class
-
-''' <summary>
 ''' Starts the default main window on fresh settings and a fresh Event.txt under the tests' HOME,
 ''' and drives it as a user would.
 ''' </summary>
