@@ -349,9 +349,11 @@ Public Class frm_Main
             Case 0
                 If dgv_Event.CurrentCell.Value = "" Then
                 Else
-                    ' BeginEdit enters edit mode. One Left key per character then moves the caret to the
-                    ' start, so "ABCDE" sends five Left keys.
+                    ' BeginEdit enters edit mode, and End puts the caret after the text (Mono selects the
+                    ' whole text there). One Left key per character then moves the caret to the start,
+                    ' so "ABCDE" sends five Left keys.
                     dgv_Event.BeginEdit(False)
+                    System.Windows.Forms.SendKeys.Send("{End}")
                     For i As Integer = (dgv_Event(HitCol, HitRow).Value.ToString.Length - 1) To 0 Step -1
                         System.Windows.Forms.SendKeys.Send("{Left}")
                     Next
@@ -374,6 +376,7 @@ Public Class frm_Main
                 If dgv_Event.CurrentCell.Value = "" Then
                 Else
                     dgv_Event.BeginEdit(False)
+                    System.Windows.Forms.SendKeys.Send("{End}")
                     For i As Integer = (dgv_Event(HitCol, HitRow).Value.ToString.Length - 1) To 0 Step -1
                         System.Windows.Forms.SendKeys.Send("{Left}")
                     Next
