@@ -111,8 +111,8 @@ Public Class cls_DGV
             For i = 0 To (.dgv_Event.Rows.Count - 1)
                 If .dgv_Event(1, i).Value <> "祝日など" Then
                     '  Set event date
-                    .dgv_Event(2, i).Value.ToString.Replace(" ", "")
-                    .dgv_Event(2, i).Value.ToString.Replace("　", "")
+                    .dgv_Event(2, i).Value = .dgv_Event(2, i).Value.ToString.Replace(" ", "")
+                    .dgv_Event(2, i).Value = .dgv_Event(2, i).Value.ToString.Replace("　", "")
                 End If
 
                 myDate = .dgv_Event(2, i).Value
@@ -152,7 +152,7 @@ Public Class cls_DGV
                         Dim myvalue As String = fnc_GetMMdd(.dgv_Event(2, i).Value)
                         If myvalue = "2/29" Then
                             'pass the 29 Feb
-                            Return 0
+                            Continue For
                         End If
 
                         ' 2020 is a leap year, so every real month-day parses. The year only

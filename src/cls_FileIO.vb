@@ -89,7 +89,7 @@ Public Class cls_FileIO
                             If frm_Main.dgv_Event(1, myRow).Value = "祝日など" Then
                                 ' A leading "*" marks a fixed day, shown in blue. Other 祝日など rows
                                 ' are shown in red.
-                                If frm_Main.dgv_Event(2, myRow).Value.ToString.Substring(0, 1) = "*" Then
+                                If frm_Main.dgv_Event(2, myRow).Value.ToString.StartsWith("*") Then
                                     'Fix Day
                                     frm_Main.dgv_Event(1, myRow).Style.ForeColor = Color.Blue
                                     frm_Main.dgv_Event(2, myRow).Style.ForeColor = Color.Blue

@@ -108,10 +108,10 @@ Public Class cls_Holidays
                     date_lastMakeDay = int_ThisYYYY.ToString & "/11/23"
                 End If
             Case "天皇誕生日"
-                If str_TodaysMMdd > "12/23" Then
-                    date_lastMakeDay = (int_ThisYYYY + 1).ToString & "/12/23"
+                If str_TodaysMMdd > "02/23" Then
+                    date_lastMakeDay = (int_ThisYYYY + 1).ToString & "/02/23"
                 Else
-                    date_lastMakeDay = int_ThisYYYY.ToString & "/12/23"
+                    date_lastMakeDay = int_ThisYYYY.ToString & "/02/23"
                 End If
             ' Names starting with "*" are events rather than holidays. The asterisk is part of the
             ' match.

@@ -162,9 +162,14 @@ Public Class cls_MySettings
 
     Public Sub prc_Write_Settings_frmWebBrowser()
 
-        ' The position is stored as is, with no check for a minimized window.
-        My.Settings.frm_WebBrowser_Location = frm_WebBrowser.Location
-        My.Settings.frm_WebBrowser_Size = frm_WebBrowser.Size
+        ' A minimized window is stored as frm_Main's is, at 100,100 and its minimum size.
+        If frm_WebBrowser.WindowState = FormWindowState.Minimized Then
+            My.Settings.frm_WebBrowser_Location = New Point(100, 100)
+            My.Settings.frm_WebBrowser_Size = frm_WebBrowser.MinimumSize
+        Else
+            My.Settings.frm_WebBrowser_Location = frm_WebBrowser.Location
+            My.Settings.frm_WebBrowser_Size = frm_WebBrowser.Size
+        End If
         My.Settings.Save()
 
     End Sub

@@ -116,9 +116,14 @@ Public Class frm_Main
 
     Private Sub frm_Main_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
 
-        ' Only the tray menu's close item sets this flag. Every other close is cancelled and the
-        ' window is hidden to the tray instead.
+        ' Only the tray menu's close item sets this flag. A Windows shutdown or logoff saves as that
+        ' item does and goes ahead. Every other close is cancelled and the window is hidden to the
+        ' tray instead.
         If Is_ContextMenu_Close Then
+        ElseIf e.CloseReason = CloseReason.WindowsShutDown Then
+            Call cls_MySettings.prc_Write_Settings_dgvEvent()
+            Call cls_MySettings.prc_Write_Settings_frmMain()
+            Call cls_FileIO.prc_DGV_2_File()
         Else
             ' Raised while hiding so that Resize skips its layout work.
             Is_Ignore_Event = True
@@ -260,6 +265,10 @@ Public Class frm_Main
                     Else
                         wkYear = CInt(Format(Date.Now, "yyyy")) + 1
                     End If
+                    ' 29 February comes only in a leap year, so the count runs to the next one.
+                    Do While wkMMdd = "02/29" AndAlso Not Date.IsLeapYear(wkYear)
+                        wkYear = CInt(wkYear) + 1
+                    Loop
                     wkDate = wkYear _
                            + "/" _
                            + wkMMdd _
@@ -401,7 +410,10 @@ Public Class frm_Main
             Exit Sub
         End If
 
-        ' This uses HitRow and HitCol from the last click, not the event's own indices.
+        ' The changed cell's own indices, not the last click's: code such as Insert Row writes other
+        ' cells.
+        Dim HitRow As Integer = e.RowIndex
+        Dim HitCol As Integer = e.ColumnIndex
         Select Case HitCol
             Case 1
                 If (dgv_Event(1, HitRow).Value = "祝日など") Then
@@ -596,6 +608,10 @@ Public Class frm_Main
 
         Dim wkRow As Integer
 
+        ' With no current cell, as when every row is gone, there is no row to remove.
+        If dgv_Event.CurrentCell Is Nothing Then
+            Exit Sub
+        End If
         wkRow = dgv_Event.CurrentCell.RowIndex
 
         ' A row with an empty event name is removed without asking.

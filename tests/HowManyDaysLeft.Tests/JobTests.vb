@@ -51,8 +51,15 @@ Partial Public Class AppTests
         Dim f = Start(Row("a", "年月日", ahead.ToString("yyyy年M月d日"), "日数", "", "", ""),
                       Row("b", "月日", monthDay.ToString("M月d日"), "時間数", "", "", ""),
                       Row("c", "祝日など", "元日", "日数", "", "", Today.AddDays(3).ToString("yyyy/MM/dd")),
-                      Row("d", "年月日", Today.AddDays(-5).ToString("yyyy年M月d日"), "日数", "", "", ""))
-        WaitFor(Function() Cell(f, 4, 3) <> "")
+                      Row("d", "年月日", Today.AddDays(-5).ToString("yyyy年M月d日"), "日数", "", "", ""),
+                      Row("e", "月日", "2月29日", "日数", "", "", ""))
+        ' 29 February counts down to the next leap year's.
+        Dim leapDay = Today.AddDays(1)
+        Do Until leapDay.Month = 2 AndAlso leapDay.Day = 29
+            leapDay = leapDay.AddDays(1)
+        Loop
+        WaitFor(Function() Cell(f, 4, 4) <> "")
+        Assert.Equal(Format((leapDay - Today).Days, "#,0") & " 日", Cell(f, 4, 4))
         Assert.Equal("10 日", Cell(f, 4, 0))
         Assert.Equal(Format(Math.Truncate((nextMonthDay - Now).TotalHours), "#,0") & " 時間", Cell(f, 4, 1))
         Assert.Equal("3 日", Cell(f, 4, 2))
@@ -88,8 +95,11 @@ Partial Public Class AppTests
     <Fact>
     Sub InsertRow_AddsAnEmptyTopRow()
         Dim f = Start()
+        ' A click in the format column before the insert leaves the shifted rows as they were.
+        ClickCell(f, 1, 1)
         f.btn_Insert_Row.PerformClick()
         Assert.Equal(3, f.dgv_Event.Rows.Count)
+        Assert.Equal({"2020年7月24日", "イベントのサンプルです"}, {Cell(f, 2, 1), Cell(f, 5, 1)})
         Assert.Equal({"", "年月日", "", "日数", "", "", ""}, Enumerable.Range(0, 7).Select(Function(c) Cell(f, c, 0)))
         Assert.Equal("東京オリンピック 開催日", Cell(f, 0, 1))
         Assert.Same(f.dgv_Event(0, 0), f.dgv_Event.CurrentCell)
@@ -105,6 +115,10 @@ Partial Public Class AppTests
         Assert.Equal(0, Dialogs(Sub() f.btn_Remove_Row.PerformClick()))
         Assert.Equal(2, f.dgv_Event.Rows.Count)
         Assert.Equal("東京オリンピック 開催日", Cell(f, 0, 0))
+        ' With no rows left there is no current cell, and the button does nothing.
+        f.dgv_Event.Rows.Clear()
+        Assert.Null(f.dgv_Event.CurrentCell)
+        f.btn_Remove_Row.PerformClick()
     End Sub
 
     <Fact>
@@ -202,6 +216,11 @@ Partial Public Class AppTests
         Assert.True(f.Visible)
         Assert.False(f.NotifyIcon.Visible)
         Assert.Equal(handle, f.Handle)
+        ' A Windows shutdown or logoff is not held up, and the grid is saved.
+        Dim shutdown As New FormClosingEventArgs(CloseReason.WindowsShutDown, False)
+        Raise(f, "OnFormClosing", shutdown)
+        Assert.False(shutdown.Cancel)
+        Assert.Equal(3, File.ReadAllLines(EventFile).Length)
     End Sub
 
     <Fact>

@@ -19,7 +19,7 @@ Partial Public Class AppTests
     <Fact>
     Sub Holidays_FixedDaysAreThisYearsUntilTheyPass()
         For Each h In {"元日 1 1", "建国記念の日 2 11", "昭和の日 4 29", "憲法記念日 5 3", "みどりの日 5 4", "こどもの日 5 5", "山の日 8 11",
-                       "文化の日 11 3", "勤労感謝の日 11 23", "*バレンタインデー 2 14", "*ホワイトデー 3 14", "*クリスマス 12 25"}
+                       "文化の日 11 3", "勤労感謝の日 11 23", "天皇誕生日 2 23", "*バレンタインデー 2 14", "*ホワイトデー 3 14", "*クリスマス 12 25"}
             Dim p = h.Split(" "c)
             Assert.Equal(NextDate(Function(y) New Date(y, CInt(p(1)), CInt(p(2)))), App.Forms.cls_Holidays.fnc_Get_Holiday(p(0)))
         Next
@@ -99,13 +99,15 @@ Partial Public Class AppTests
                       Row("x", "年月日", "2099年1月2日", "時間数", "", "メモ", ""))
         Dim rows = Function() Enumerable.Range(0, f.dgv_Event.Rows.Count).Select(
             Function(r) Row(Enumerable.Range(0, 7).Select(Function(c) Cell(f, c, r)).ToArray())).ToArray()
+        ' A 祝日など row with no date yet is read back too, with the rows after it.
+        f.dgv_Event.Rows.Insert(0, "y", "祝日など", "", "日数", "", "", "")
         Dim before = rows()
         f.dgv_Event(4, 0).Value = "3 日"
         App.Forms.cls_FileIO.prc_DGV_2_File()
         f.dgv_Event.Rows.Clear()
-        App.Forms.cls_FileIO.prc_File_2_DGV()
+        Assert.Equal(0, Dialogs(Sub() App.Forms.cls_FileIO.prc_File_2_DGV()))
         Assert.Equal(before, rows())
-        Assert.Equal(Color.Blue, f.dgv_Event(2, 0).Style.ForeColor)
+        Assert.Equal(Color.Blue, f.dgv_Event(2, 1).Style.ForeColor)
     End Sub
 
     <Fact>
