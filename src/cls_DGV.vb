@@ -111,8 +111,7 @@ Public Class cls_DGV
             For i = 0 To (.dgv_Event.Rows.Count - 1)
                 If .dgv_Event(1, i).Value <> "祝日など" Then
                     '  Set event date
-                    .dgv_Event(2, i).Value = .dgv_Event(2, i).Value.ToString.Replace(" ", "")
-                    .dgv_Event(2, i).Value = .dgv_Event(2, i).Value.ToString.Replace("　", "")
+                    .dgv_Event(2, i).Value = .dgv_Event(2, i).Value.ToString.Replace(" ", "").Replace("　", "")
                 End If
 
                 myDate = .dgv_Event(2, i).Value
