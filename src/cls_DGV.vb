@@ -8,7 +8,7 @@ Public Class cls_DGV
     ''' Column settings rely on the grid having at least seven columns, with index 4 holding the
     ''' computed result and index 6 hidden.
     ''' </summary>
-    Public Sub prc_Prepair_dgv_Event()
+    Public Sub prc_Prepare_dgv_Event()
         With frm_Main.dgv_Event
             .ReadOnly = False
             .ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing

@@ -32,7 +32,7 @@ Public Class cls_Holidays
     Public Function fnc_Get_Holiday(holiday As String) As String
         ' A name that matches no Case returns today's date as converted by the current culture,
         ' which need not be in yyyy/MM/dd form.
-        Dim date_lastMakeDay As String = Today
+        Dim str_HolidayDate As String = Today
         ' Only surrounding spaces are removed. The name must otherwise match a Case exactly.
         Dim str_holiday As String = holiday.Trim()
         Select Case str_holiday
@@ -40,106 +40,106 @@ Public Class cls_Holidays
                 ' The comparison is strict ">", so on 01/01 itself this year's date is returned.
                 ' From 01/02 on, next year's is returned.
                 If str_TodaysMMdd > "01/01" Then
-                    date_lastMakeDay = (int_ThisYYYY + 1).ToString & "/01/01"
+                    str_HolidayDate = (int_ThisYYYY + 1).ToString & "/01/01"
                 Else
-                    date_lastMakeDay = int_ThisYYYY.ToString & "/01/01"
+                    str_HolidayDate = int_ThisYYYY.ToString & "/01/01"
                 End If
             Case "成人の日"
                 ' The year rollover for weekday-based days happens inside fnc_NthMonday, not here.
-                date_lastMakeDay = fnc_NthMonday(int_ThisYYYY, 1, 2)
+                str_HolidayDate = fnc_NthMonday(int_ThisYYYY, 1, 2)
             Case "建国記念の日"
                 If str_TodaysMMdd > "02/11" Then
-                    date_lastMakeDay = (int_ThisYYYY + 1).ToString & "/02/11"
+                    str_HolidayDate = (int_ThisYYYY + 1).ToString & "/02/11"
                 Else
-                    date_lastMakeDay = int_ThisYYYY.ToString & "/02/11"
+                    str_HolidayDate = int_ThisYYYY.ToString & "/02/11"
                 End If
             Case "春分の日"
                 ' The equinox day moves from year to year, so it comes from a formula instead of a
                 ' fixed MM/dd.
-                date_lastMakeDay = fnc_SpringEquinox_Day()
+                str_HolidayDate = fnc_SpringEquinox_Day()
             Case "昭和の日"
                 If str_TodaysMMdd > "04/29" Then
-                    date_lastMakeDay = (int_ThisYYYY + 1).ToString & "/04/29"
+                    str_HolidayDate = (int_ThisYYYY + 1).ToString & "/04/29"
                 Else
-                    date_lastMakeDay = int_ThisYYYY.ToString & "/04/29"
+                    str_HolidayDate = int_ThisYYYY.ToString & "/04/29"
                 End If
             Case "憲法記念日"
                 If str_TodaysMMdd > "05/03" Then
-                    date_lastMakeDay = (int_ThisYYYY + 1).ToString & "/05/03"
+                    str_HolidayDate = (int_ThisYYYY + 1).ToString & "/05/03"
                 Else
-                    date_lastMakeDay = int_ThisYYYY.ToString & "/05/03"
+                    str_HolidayDate = int_ThisYYYY.ToString & "/05/03"
                 End If
             Case "みどりの日"
                 If str_TodaysMMdd > "05/04" Then
-                    date_lastMakeDay = (int_ThisYYYY + 1).ToString & "/05/04"
+                    str_HolidayDate = (int_ThisYYYY + 1).ToString & "/05/04"
                 Else
-                    date_lastMakeDay = int_ThisYYYY.ToString & "/05/04"
+                    str_HolidayDate = int_ThisYYYY.ToString & "/05/04"
                 End If
             Case "こどもの日"
                 If str_TodaysMMdd > "05/05" Then
-                    date_lastMakeDay = (int_ThisYYYY + 1).ToString & "/05/05"
+                    str_HolidayDate = (int_ThisYYYY + 1).ToString & "/05/05"
                 Else
-                    date_lastMakeDay = int_ThisYYYY.ToString & "/05/05"
+                    str_HolidayDate = int_ThisYYYY.ToString & "/05/05"
                 End If
             Case "海の日"
-                date_lastMakeDay = fnc_NthMonday(int_ThisYYYY, 7, 3)
+                str_HolidayDate = fnc_NthMonday(int_ThisYYYY, 7, 3)
             Case "山の日"
                 If str_TodaysMMdd > "08/11" Then
-                    date_lastMakeDay = (int_ThisYYYY + 1).ToString & "/08/11"
+                    str_HolidayDate = (int_ThisYYYY + 1).ToString & "/08/11"
                 Else
-                    date_lastMakeDay = int_ThisYYYY.ToString & "/08/11"
+                    str_HolidayDate = int_ThisYYYY.ToString & "/08/11"
                 End If
             Case "敬老の日"
-                date_lastMakeDay = fnc_NthMonday(int_ThisYYYY, 9, 3)
+                str_HolidayDate = fnc_NthMonday(int_ThisYYYY, 9, 3)
             Case "秋分の日"
-                date_lastMakeDay = fnc_AutumnalEquinoxDay()
+                str_HolidayDate = fnc_AutumnalEquinoxDay()
             Case "体育の日"
-                date_lastMakeDay = fnc_NthMonday(int_ThisYYYY, 10, 2)
+                str_HolidayDate = fnc_NthMonday(int_ThisYYYY, 10, 2)
             Case "文化の日"
                 If str_TodaysMMdd > "11/03" Then
-                    date_lastMakeDay = (int_ThisYYYY + 1).ToString & "/11/03"
+                    str_HolidayDate = (int_ThisYYYY + 1).ToString & "/11/03"
                 Else
-                    date_lastMakeDay = int_ThisYYYY.ToString & "/11/03"
+                    str_HolidayDate = int_ThisYYYY.ToString & "/11/03"
                 End If
             Case "勤労感謝の日"
                 If str_TodaysMMdd > "11/23" Then
-                    date_lastMakeDay = (int_ThisYYYY + 1).ToString & "/11/23"
+                    str_HolidayDate = (int_ThisYYYY + 1).ToString & "/11/23"
                 Else
-                    date_lastMakeDay = int_ThisYYYY.ToString & "/11/23"
+                    str_HolidayDate = int_ThisYYYY.ToString & "/11/23"
                 End If
             Case "天皇誕生日"
                 If str_TodaysMMdd > "02/23" Then
-                    date_lastMakeDay = (int_ThisYYYY + 1).ToString & "/02/23"
+                    str_HolidayDate = (int_ThisYYYY + 1).ToString & "/02/23"
                 Else
-                    date_lastMakeDay = int_ThisYYYY.ToString & "/02/23"
+                    str_HolidayDate = int_ThisYYYY.ToString & "/02/23"
                 End If
             ' Names starting with "*" are events rather than holidays. The asterisk is part of the
             ' match.
             Case "*バレンタインデー"
                 If str_TodaysMMdd > "02/14" Then
-                    date_lastMakeDay = (int_ThisYYYY + 1).ToString & "/02/14"
+                    str_HolidayDate = (int_ThisYYYY + 1).ToString & "/02/14"
                 Else
-                    date_lastMakeDay = int_ThisYYYY.ToString & "/02/14"
+                    str_HolidayDate = int_ThisYYYY.ToString & "/02/14"
                 End If
             Case "*ホワイトデー"
                 If str_TodaysMMdd > "03/14" Then
-                    date_lastMakeDay = (int_ThisYYYY + 1).ToString & "/03/14"
+                    str_HolidayDate = (int_ThisYYYY + 1).ToString & "/03/14"
                 Else
-                    date_lastMakeDay = int_ThisYYYY.ToString & "/03/14"
+                    str_HolidayDate = int_ThisYYYY.ToString & "/03/14"
                 End If
             Case "*母の日"
-                date_lastMakeDay = fnc_NthSunday(int_ThisYYYY, 5, 2)
+                str_HolidayDate = fnc_NthSunday(int_ThisYYYY, 5, 2)
             Case "*父の日"
-                date_lastMakeDay = fnc_NthSunday(int_ThisYYYY, 6, 3)
+                str_HolidayDate = fnc_NthSunday(int_ThisYYYY, 6, 3)
             Case "*クリスマス"
                 If str_TodaysMMdd > "12/25" Then
-                    date_lastMakeDay = (int_ThisYYYY + 1).ToString & "/12/25"
+                    str_HolidayDate = (int_ThisYYYY + 1).ToString & "/12/25"
                 Else
-                    date_lastMakeDay = int_ThisYYYY.ToString & "/12/25"
+                    str_HolidayDate = int_ThisYYYY.ToString & "/12/25"
                 End If
         End Select
 
-        Return date_lastMakeDay
+        Return str_HolidayDate
     End Function
 
     '---------------------------------------------------------------
@@ -244,10 +244,10 @@ Public Class cls_Holidays
         Dim SpringEquinox_Day As Integer = Int(ExpectedDay1 + y1 - y2)
 
         ' 春分の日が過ぎた場合、翌年分求める
-        Dim sprintEquinox As String = "03/" & SpringEquinox_Day.ToString
+        Dim springEquinox As String = "03/" & SpringEquinox_Day.ToString
         ' For years near 2000 the day has two digits, so "03/" & day lines up with the "MM/dd"
         ' form in the string comparison.
-        If str_TodaysMMdd > sprintEquinox Then
+        If str_TodaysMMdd > springEquinox Then
             ' Next year's day is recomputed, not reused, because the formula depends on the year.
             y1 = (int_ThisYYYY + 1 - 2000) * 0.242194
             y2 = (int_ThisYYYY + 1 - 2000) \ 4

@@ -75,18 +75,18 @@ Public Class cls_MySettings
     '
     Public Sub prc_Read_Settings_TextFile()
         ' テキストは　「C:\Users\user name\AppData\Local\HowManyDaysLeft」
-        Dim TextFileFoleder As String = System.Environment.GetFolderPath(
+        Dim TextFileFolder As String = System.Environment.GetFolderPath(
                                     Environment.SpecialFolder.UserProfile) &
                                     "\AppData\Local\HowManyDaysLeft"
         ' The path is rebuilt from the user profile on every call, which replaces any stored name.
         ' It is only kept if a later Save runs.
-        My.Settings.TextFileName = TextFileFoleder & "\Event.txt"
+        My.Settings.TextFileName = TextFileFolder & "\Event.txt"
 
         '---------------------------------------------------------------
         ' フォルダが存在しない場合、作成
         '---------------------------------------------------------------
-        If IO.Directory.Exists(TextFileFoleder) = False Then
-            IO.Directory.CreateDirectory(TextFileFoleder)
+        If IO.Directory.Exists(TextFileFolder) = False Then
+            IO.Directory.CreateDirectory(TextFileFolder)
         End If
 
     End Sub

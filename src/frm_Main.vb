@@ -20,7 +20,7 @@ Public Class frm_Main
 
         'Read my.setting [frm_Main]
         '       and [dgv_Event]
-        Call cls_DGV.prc_Prepair_dgv_Event()
+        Call cls_DGV.prc_Prepare_dgv_Event()
         ' Settings are read after the grid is prepared and before the file is loaded into it. Keep
         ' this order when adding steps.
         Call cls_MySettings.prc_Read_Settings_frmMain()
