@@ -11,8 +11,7 @@ Public Class cls_FileIO
     Public Sub prc_DGV_2_File()
         Dim fName = My.Settings.TextFileName
 
-        Dim wrt
-        wrt = New StreamWriter(fName, False, Encoding.UTF8)
+        Dim wrt As New StreamWriter(fName, False, Encoding.UTF8)
 
         Dim data As String = ""
         Dim myValue As String

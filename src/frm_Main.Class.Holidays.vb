@@ -1,4 +1,3 @@
-Imports HowManyDaysLeft.cls_Holidays
 ''' <summary>
 ''' Works out the next date of each named holiday or event as a "yyyy/MM/dd" string. A date that
 ''' falls on today counts as still to come, not as past.
@@ -254,7 +253,7 @@ Public Class cls_Holidays
             SpringEquinox_Day = Int(ExpectedDay1 + y1 - y2)
             Return (int_ThisYYYY + 1).ToString & "/03/" & SpringEquinox_Day.ToString
         Else
-            Return (int_ThisYYYY).ToString & "/03/" & SpringEquinox_Day.ToString
+            Return int_ThisYYYY.ToString & "/03/" & SpringEquinox_Day.ToString
         End If
     End Function
 
@@ -280,7 +279,7 @@ Public Class cls_Holidays
             AutumnalEquinoxDay = Int(ExpectedDay1 + y1 - y2)
             Return (int_ThisYYYY + 1).ToString & "/09/" & AutumnalEquinoxDay.ToString
         Else
-            Return (int_ThisYYYY).ToString & "/09/" & AutumnalEquinoxDay.ToString
+            Return int_ThisYYYY.ToString & "/09/" & AutumnalEquinoxDay.ToString
         End If
     End Function
 

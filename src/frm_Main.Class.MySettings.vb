@@ -56,7 +56,7 @@ Public Class cls_MySettings
             ' Only an X of exactly 0 counts as unset here.
             frm_WebBrowser.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Else
-            frm_WebBrowser.Location = New Point(My.Settings.frm_WebBrowser_Location)
+            frm_WebBrowser.Location = My.Settings.frm_WebBrowser_Location
         End If
 
         '---------------------------------------------------------------
@@ -66,7 +66,7 @@ Public Class cls_MySettings
             ' When no width has been saved, the window opens at 800 x 400.
             frm_WebBrowser.Size = New Size(800, 400)
         Else
-            frm_WebBrowser.Size = New Size(My.Settings.frm_WebBrowser_Size)
+            frm_WebBrowser.Size = My.Settings.frm_WebBrowser_Size
         End If
     End Sub
 

@@ -70,9 +70,9 @@ Public Class frm_Main
         'Version --> Text
         Dim myFileVersionInfo As FileVersionInfo
         myFileVersionInfo = FileVersionInfo.GetVersionInfo(System.Reflection.Assembly.GetExecutingAssembly.Location)
-        Dim myVersion As String = myFileVersionInfo.ProductVersion.ToString
+        Dim myVersion As String = myFileVersionInfo.ProductVersion
         ' ChrW(12288) is a full-width space that pads the title.
-        Me.Text = ChrW(12288) + "あと何日？　（ver. " + myVersion.ToString + "）"
+        Me.Text = ChrW(12288) + "あと何日？　（ver. " + myVersion + "）"
 
         lbl_Msg_Bottom.Text = ""
 
@@ -91,13 +91,13 @@ Public Class frm_Main
         graphicsDpi = CInt(e.Graphics.DpiX)
 
         Select Case graphicsDpi
-            Case = 96
+            Case 96
                 dpiPercent = 100
-            Case = 120
+            Case 120
                 dpiPercent = 125
-            Case = 144
+            Case 144
                 dpiPercent = 150
-            Case = 192
+            Case 192
                 dpiPercent = 200
         End Select
 
@@ -293,7 +293,7 @@ Public Class frm_Main
 
         'Month
         Dim posSt As Integer
-        Dim posED As String
+        Dim posED As Integer
         Dim strLng As Integer
 
         posSt = inputMMdd.IndexOf("月")
@@ -625,7 +625,7 @@ Public Class frm_Main
 
             'Show Message Dialog "Are you sure to delete the row?"
             Select Case MessageBox.Show(dgv_Event(0, wkRow).Value _
-                                      & Chr(13) _
+                                      & vbCr _
                                       & "この行を削除しますか？",
                                         Me.Text,
                                         MessageBoxButtons.YesNo,
